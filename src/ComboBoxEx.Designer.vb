@@ -1,0 +1,8 @@
+Partial Class ComboBoxEx
+
+    Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        Me.ResumeLayout(False)
+    End Sub
+
+End Class

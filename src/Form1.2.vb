@@ -1,0 +1,6 @@
+Imports System.Security.Permissions
+Imports System.Threading
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+End Class
