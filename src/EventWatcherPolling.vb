@@ -64,7 +64,7 @@ Public Class EventWatcherPolling
         ' A failing query leaves the letters collected so far.
         On Error Resume Next
         Dim sReturn As String = ""
-        Dim s1 As Long = Timer
+        Dim s1 As Long = DateAndTime.Timer
         Dim objCollection1, objCollection2 As Management.ManagementObjectSearcher
         Dim objItem1, objItem2 As ManagementObject
         Dim oQuery1, oQuery2 As ObjectQuery
@@ -98,7 +98,7 @@ Public Class EventWatcherPolling
             oEnumerator1 = Nothing
             ' A disk with two volumes gives "E:,F:," here and "E:,F:" after trimming.
             sReturn = sReturn.Trim(",")
-        Loop While sReturn = "" And Timer - s1 > 15
+        Loop While sReturn = "" And DateAndTime.Timer - s1 > 15
         Return sReturn
 
     End Function

@@ -52,9 +52,9 @@ Public Class Finlly
 
             ' Timer counts seconds since midnight. This waits about one second, pumping messages,
             ' so the new process can appear in WMI.
-            Dim t As Double = Timer
-            Do While Timer - t < 1
-                Console.WriteLine(Timer & ", " & t & ", " & (Timer - t))
+            Dim t As Double = DateAndTime.Timer
+            Do While DateAndTime.Timer - t < 1
+                Console.WriteLine(DateAndTime.Timer & ", " & t & ", " & (DateAndTime.Timer - t))
                 Application.DoEvents()
             Loop
             Application.DoEvents()
@@ -142,9 +142,9 @@ Public Class Finlly
             oInputArgs("CommandLine") = "explorer.exe /select, d:\@Photos\2009\01-09 Lunettes\IMG_3528.JPG"
             Dim oOutParams As ManagementBaseObject = oWshClass.InvokeMethod("Create", oInputArgs, Nothing)
 
-            Dim t As Double = Timer
-            Do While Timer - t < 1
-                Console.WriteLine(Timer & ", " & t & ", " & (Timer - t))
+            Dim t As Double = DateAndTime.Timer
+            Do While DateAndTime.Timer - t < 1
+                Console.WriteLine(DateAndTime.Timer & ", " & t & ", " & (DateAndTime.Timer - t))
                 Application.DoEvents()
             Loop
             Application.DoEvents()
