@@ -1,0 +1,59 @@
+Imports SynchroPhotoDirs
+
+Public Class StartTests
+
+    <Fact>
+    Public Sub Start_OpensTheTabsAndRestoresTheLastSourceAndDestination()
+        Dim Src As String = NewDir(), Dest As String = NewDir()
+        Directory.CreateDirectory(Path.Combine(Dest, "2024"))
+        Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\SyncroPhotoDirs")
+        reg.SetValue("Source", Src)
+        reg.SetValue("Target", Dest)
+        reg.Close()
+        Dim f As Form1 = StartForm()
+        Try
+            Assert.Equal({"Classement", "Date / Heure", "Rapports de copie"}, f.TabControl2.TabPages.Cast(Of TabPage).Select(Function(p) p.Text))
+            Assert.Equal(43, f.ImageList1.Images.Count)
+            Assert.Equal(Src, f.CbbSource.Text)
+            Assert.Equal(Dest, f.CbbDest.Text)
+            Assert.True(f.CbbSource.Enabled And f.CbbDest.Enabled)
+            Assert.Equal({Path.Combine(Dest, "2024")}, f.ListBox3.Items.Cast(Of Object).Select(Function(x) x.ToString))
+        Finally
+            CloseForm(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Close_SavesTheHistoriesThatTheNextStartReadsBack()
+        Dim Src As String = NewDir()
+        Dim f As Form1 = StartForm()
+        f.ComboBoxFiltre.Text = "*.jpg;*.mov"
+        f.UpdateDirInfos(f.CbbSource, Src, True)
+        CloseForm(f)
+        f = StartForm()
+        Try
+            Assert.Equal("*.jpg;*.mov", f.ComboBoxFiltre.Text)
+            Assert.Contains(Src, f.CbbSource.Items.Cast(Of Object).Select(Function(x) x.ToString))
+        Finally
+            CloseForm(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ChooseSource_TheDialogAnsweredSetsTheSourceAndItsDriveLabel()
+        Dim Src As String = NewDir()
+        Dim f As Form1 = StartForm()
+        Try
+            f.CbbSource.Text = Path.Combine(Src, "absent")
+            f.LabelDetect.Text = ""
+            Using Answering("OK")
+                f.Button7.PerformClick()
+            End Using
+            Assert.Equal(Src, f.CbbSource.Text)
+            Assert.NotEqual("", f.LabelDetect.Text)
+        Finally
+            CloseForm(f)
+        End Try
+    End Sub
+
+End Class
