@@ -267,7 +267,11 @@ Partial Public Class Form1
                             strDirDest = Path.Combine(REPERTOIRE_DESTINATION, strStrRepDest)
 
                             ' modif 2.5.7
+                            ' A year that the archive does not hold yet has no day folder.
+                            strSecDirs = New String() {}
+                            On Error Resume Next
                             strSecDirs = Directory.GetDirectories(REPERTOIRE_DESTINATION, strStrRepDest & "*")
+                            On Error GoTo ErrLabel
                             ' si 1 répétoire trouvé
                             If strSecDirs.Count > 0 Then
                                 Dim strTmpLastDir = Path.GetFileName(strSecDirs(0))

@@ -6,13 +6,15 @@ Public Class ClassementTests
     Private Dest As String = NewDir()
 
     ' Source: a.jpg of 1 March, already in the archive's "03-01 Anniversaire"; b.jpg of 2 March in
-    ' the source and sub/d.jpg; c.mov and e.txt, whose extensions the include filter lacks.
+    ' the source and sub/d.jpg, f.jpg of a year the archive lacks; c.mov and e.txt, whose
+    ' extensions the include filter lacks.
     Function Scenario() As Form1
         MakeFile(Path.Combine(Src, "a.jpg"), #3/1/2024 10:00:00 AM#)
         MakeFile(Path.Combine(Src, "b.jpg"), #3/2/2024 11:00:00 AM#)
         MakeFile(Path.Combine(Src, "c.mov"), #3/2/2024 12:00:00 PM#)
         MakeFile(Path.Combine(Src, "sub", "d.jpg"), #3/2/2024 1:00:00 PM#)
         MakeFile(Path.Combine(Src, "sub", "e.txt"), #3/2/2024 1:00:00 PM#)
+        MakeFile(Path.Combine(Src, "sub", "f.jpg"), #1/5/2025 1:00:00 PM#)
         MakeFile(Path.Combine(Dest, "2024", "03-01 Anniversaire", "a.jpg"), #3/1/2024 10:00:00 AM#)
         Dim f As Form1 = StartForm()
         f.UpdateDirInfos(f.CbbSource, Src, True)
@@ -43,12 +45,13 @@ Public Class ClassementTests
             Run(f)
             Dim r As List(Of String) = Rows(f)
             Assert.Contains("Déja copiés :1", r)
-            Assert.Contains("A Copier    :2", r)
+            Assert.Contains("A Copier    :3", r)
             Dim b As exItem = f.ListBox1.Items.OfType(Of exItem).Single(Function(x) x.Key = Path.Combine(Src, "b.jpg"))
             Assert.Equal(Path.Combine(Dest, "2024", "03-02", "b.jpg"), b.Tag)
             Dim mov As exItem = f.ListBox1.Items.OfType(Of exItem).Single(Function(x) x.Tag = "<ext>" And x.Key = ".mov")
             Assert.Equal("video", mov.typ)
-            Assert.Equal({"b.jpg", "d.jpg"}, Checked(f))
+            Assert.Equal(Path.Combine(Dest, "2025", "01-05", "f.jpg"), f.ListBox1.Items.OfType(Of exItem).Single(Function(x) x.Key.EndsWith("f.jpg")).Tag)
+            Assert.Equal({"b.jpg", "d.jpg", "f.jpg"}, Checked(f))
             Assert.True(f.RadioTransfert.Enabled)
             Assert.False(File.Exists(Path.Combine(Dest, "2024", "03-02", "b.jpg")))
         Finally
@@ -71,6 +74,46 @@ Public Class ClassementTests
             Assert.Contains("02/03/2024 11:00:00 b.jpg", File.ReadAllText(Path.Combine(Day, "__Files.cpd")))
         Finally
             CloseForm(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Reports_TheTransfersReportIsListedAndShown()
+        Dim f As Form1 = Scenario()
+        Try
+            Run(f)
+            f.RadioTransfert.Checked = True
+            Run(f)
+            f.TabControl2.SelectedTab = f.TabPageLog
+            f.ListBoxLogs.ClearSelected()
+            f.Button11.PerformClick()
+            f.ListBoxLogs.SelectedIndex = 0
+            Assert.Contains("Copiés      :3", f.TextBoxLog.Text)
+            Assert.Contains("Mode           -> Transférer", f.TextBoxLog.Text)
+            Assert.True(f.Button10.Enabled)
+        Finally
+            CloseForm(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Preview_ShowsTheSelectedRowsSourcePicture_AndLocatesIt()
+        Dim f As Form1 = Scenario()
+        Try
+            Using b As New Drawing.Bitmap(8, 8)
+                b.Save(Path.Combine(Src, "b.jpg"), Drawing.Imaging.ImageFormat.Jpeg)
+            End Using
+            File.SetLastWriteTime(Path.Combine(Src, "b.jpg"), #3/2/2024 11:00:00 AM#)
+            Run(f)
+            f.ListBox1.SelectedItem = f.ListBox1.Items.OfType(Of exItem).Single(Function(x) x.Key.EndsWith("b.jpg"))
+            Assert.True(f.RadioButtonSrc.Checked)
+            Assert.NotNull(f.PictureBox1.Image)
+            Assert.Equal("b.jpg", f.LabelInfos.Text)
+            Dim Before As Integer = Explorers()
+            Quietly(Sub() f.ButtonShowSrcDir.PerformClick())
+            Assert.Equal(Before + 1, Explorers())
+        Finally
+            Quietly(Sub() CloseForm(f))
         End Try
     End Sub
 
@@ -114,7 +157,7 @@ Public Class ClassementTests
             f.ButtonNothing.PerformClick()
             Assert.Empty(Checked(f))
             f.ButtonInv.PerformClick()
-            Assert.Equal({"b.jpg", "d.jpg"}, Checked(f))
+            Assert.Equal({"b.jpg", "d.jpg", "f.jpg"}, Checked(f))
             f.RadioDirs.Checked = True
             f.ListBox1.SelectedItem = f.ListBox1.Items.OfType(Of exItem).Single(Function(x) x.Key.EndsWith("d.jpg"))
             f.ButtonNothing.PerformClick()

@@ -24,12 +24,16 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub Close_SavesTheHistoriesThatTheNextStartReadsBack()
+    Public Sub ExploreThenClose_ClosesTheExplorers_AndSavesTheHistoriesThatTheNextStartReadsBack()
         Dim Src As String = NewDir()
+        Dim Before As Integer = Explorers()
         Dim f As Form1 = StartForm()
         f.ComboBoxFiltre.Text = "*.jpg;*.mov"
         f.UpdateDirInfos(f.CbbSource, Src, True)
+        Quietly(Sub() f.Button2.PerformClick())
+        Assert.Equal(Before + 1, Explorers())
         CloseForm(f)
+        Assert.Equal(Before, Explorers())
         f = StartForm()
         Try
             Assert.Equal("*.jpg;*.mov", f.ComboBoxFiltre.Text)

@@ -54,6 +54,22 @@ Module TestHelpers
         Return t
     End Function
 
+    ' The explorer windows (stand-ins) running, as Finlly lists them
+    Function Explorers() As Integer
+        Return New Finlly().getProcessIdList().Count
+    End Function
+
+    ' Finlly prints while it waits for a new window
+    Sub Quietly(a As Action)
+        Dim Out As TextWriter = Console.Out
+        Console.SetOut(TextWriter.Null)
+        Try
+            a()
+        Finally
+            Console.SetOut(Out)
+        End Try
+    End Sub
+
     Function Buttons(c As Control) As IEnumerable(Of Button)
         Return c.Controls.OfType(Of Button).Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Buttons(x)))
     End Function
