@@ -29,7 +29,7 @@ Public Class DateTests
     End Sub
 
     <Fact>
-    Public Sub Browser_ListsFoldersAndFilesWithRecordedAndCurrentDates_ByDateOrName()
+    Public Sub Browser_ListsFoldersAndFilesWithRecordedAndCurrentDates_ByDateOrName_AndReloads()
         Dim f As Form1 = Archive()
         Try
             Assert.Equal({Dest & " <parent>", Day}, f.ListBox3.Items.Cast(Of String))
@@ -39,6 +39,11 @@ Public Class DateTests
             Assert.Equal({"a.jpg", "b.jpg"}, Files(f).Select(Function(x) x.Key))
             Assert.Equal("01/03/2024 09:00:00", Files(f)(1).Tag)
             Assert.Equal("01/03/2024 11:00:00", Files(f)(1).typ)
+            SelectFile(f, "b.jpg")
+            File.Delete(Path.Combine(Day, "a.jpg"))
+            f.ButtonReloadListe3.PerformClick()
+            Assert.Equal({"b.jpg"}, Files(f).Select(Function(x) x.Key))
+            Assert.Equal("b.jpg", CType(f.ListBox2.SelectedItem, exItem).Key)
         Finally
             CloseForm(f)
         End Try
