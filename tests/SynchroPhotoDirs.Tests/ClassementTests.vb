@@ -1,5 +1,3 @@
-Imports SynchroPhotoDirs
-
 Public Class ClassementTests
 
     Private Src As String = NewDir()

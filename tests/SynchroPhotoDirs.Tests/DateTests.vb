@@ -1,5 +1,3 @@
-Imports SynchroPhotoDirs
-
 Public Class DateTests
 
     Private Dest As String = NewDir()

@@ -1,5 +1,3 @@
-Imports SynchroPhotoDirs
-
 Public Class DriveTests
 
     Shared Sub WaitFor(Condition As Func(Of Boolean))

@@ -1,5 +1,3 @@
-Imports SynchroPhotoDirs
-
 Public Class IniTests
 
     <Fact>

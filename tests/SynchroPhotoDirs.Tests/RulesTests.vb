@@ -1,5 +1,3 @@
-Imports SynchroPhotoDirs
-
 ' The rules that the jobs rest on
 Public Class RulesTests
 

@@ -1,5 +1,3 @@
-Imports SynchroPhotoDirs
-
 Public Class StartTests
 
     <Fact>

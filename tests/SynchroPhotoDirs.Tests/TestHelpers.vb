@@ -1,5 +1,3 @@
-Imports SynchroPhotoDirs
-
 ''' <summary>
 ''' The window made as the program's start makes it, folders of dated files, and answers to the
 ''' message boxes and dialogs that a job raises.
