@@ -43,11 +43,7 @@ Partial Public Class Form1
     ' Rapport de copie : les lignes de ListBox1, dans un fichier nommé d'après le début du traitement
     Sub saveLog(ByVal t As Date)
         Dim LogFile As String = Path.Combine(AppPath(), Format(t, "yyyy-MM-dd HH-mm-ss") & ".txt")
-        Dim Lines As String = ""
-        For Each Line As Object In ListBox1.Items
-            Lines &= Line.ToString & vbCrLf
-        Next
-        FilePut(LogFile, Lines)
+        FilePut(LogFile, GetListBuffer(ListBox1))
         ChargerLogs(Path.GetFileName(LogFile))
     End Sub
 
@@ -75,7 +71,7 @@ Partial Public Class Form1
         Dim Thumbs As String = Path.Combine(Dr, ThumbDir)
         For Each FullPath As String In Directory.GetFiles(Dr, Pattern)
             Dim Thumb As String = Path.Combine(Thumbs, Path.GetFileName(FullPath) & ".jpg")
-            If Strings.Left(ExtensionInfos(Path.GetExtension(FullPath), False, ""), 5) = "video" And (bForce Or Not File.Exists(Thumb)) Then
+            If Trim(ExtractAtom(ExtensionInfos(Path.GetExtension(FullPath), False, ""), "-")) = "video" And (bForce Or Not File.Exists(Thumb)) Then
                 Directory.CreateDirectory(Thumbs)
                 myProc = Process.Start(New ProcessStartInfo("ffmpeg", "-y -loglevel error -i " & QuoFile(FullPath) & " -frames:v 1 -vf scale=256:-1 " & QuoFile(Thumb)) With {.UseShellExecute = False, .CreateNoWindow = True})
                 myProc.WaitForExit()
@@ -140,12 +136,10 @@ Partial Public Class Form1
 
     ' Aperçu de la ligne sélectionnée de ListBox1 : source ou destination, n = 2 pour un répertoire
     Sub ShowFile(ByVal n As Integer)
-        If n = 2 Then
-            ShowFileEx("", PictureBox1, LabelInfos, LabelFileTitle, Nothing, PictureBoxMovie1, Nothing, ListBox1.SelectedItem, 1, "", "")
-            LabelInfos.Text = ListBox1.Text
-        Else
-            ShowFileEx(getFileFromList(Not RadioButtonSrc.Checked, Nothing), PictureBox1, LabelInfos, LabelFileTitle, Nothing, PictureBoxMovie1, Nothing, ListBox1.SelectedItem, 1, "", "")
-        End If
+        Dim FileName As String = ""
+        If n <> 2 Then FileName = getFileFromList(Not RadioButtonSrc.Checked, Nothing)
+        ShowFileEx(FileName, PictureBox1, LabelInfos, LabelFileTitle, Nothing, PictureBoxMovie1, Nothing, ListBox1.SelectedItem, 1, "", "")
+        If n = 2 Then LabelInfos.Text = ListBox1.Text
     End Sub
 
     ' Ouvre le fichier source ou destination de la ligne sélectionnée, ou le montre dans l'explorateur (bDir)

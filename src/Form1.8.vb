@@ -173,10 +173,10 @@ Partial Public Class Form1
     '--- Rapports de copie --------------------------------------------------------------------
     ' Liste des rapports, le plus récent en tête ; Selection est choisi s'il y est
     Sub ChargerLogs(Optional ByVal Selection As String = "")
-        Dim Logs() As String = Directory.GetFiles(AppPath(), "*.txt")
+        LabelLog.Text = AppPath()
+        Dim Logs() As String = Directory.GetFiles(LabelLog.Text, "*.txt")
         Array.Sort(Logs)
         Array.Reverse(Logs)
-        LabelLog.Text = AppPath()
         ListBoxLogs.Items.Clear()
         For Each LogFile As String In Logs
             ListBoxLogs.Items.Add(Path.GetFileName(LogFile))

@@ -380,7 +380,7 @@ Module ModuleTools2
         GetListBuffer = ""
         For i = 0 To Lst.Items.Count - 1
             If Len(GetListBuffer) > 0 Then GetListBuffer = GetListBuffer & vbCrLf
-            GetListBuffer = GetListBuffer & Lst.Items(i)
+            GetListBuffer = GetListBuffer & Lst.Items(i).ToString
         Next
     End Function
     Public Sub MouseOff(Optional ByVal ShowWait As Boolean = False, Optional ByVal ShowStop As Boolean = False,
