@@ -89,14 +89,14 @@ Partial Public Class Form1
             Dim KeySrc As String, ValFileDicDest As String
             ' The checked rows are read before Listbox1Clear empties the list, as they hold
             ' the user's choice from the previous Vérifier run. Rows for which getFileFromList
-            ' gives no destination are skipped. A repeated source path makes Add throw and
-            ' ends in ErrLabel.
+            ' gives no destination are skipped, and so are folder rows, whose key is only
+            ' their row count: checking one has checked its files.
             For Each item In ListBox1.CheckedItems
 
                 ' seulement les fichiers
                 KeySrc = getFileFromList(False, item)
                 ValFileDicDest = getFileFromList(True, item)
-                If ValFileDicDest <> "" Then
+                If ValFileDicDest <> "" And ValFileDicDest <> "<dir>" Then
                     dMoveManually.Add(KeySrc, ValFileDicDest)
                 End If
             Next

@@ -60,13 +60,20 @@ Public Class ClassementTests
     <Fact>
     Public Sub TransferCopy_CopiesCheckedFilesAndRecordsTheirDates()
         Dim f As Form1 = Scenario()
+        MakeFile(Path.Combine(Src, "sub2", "g.jpg"), #3/2/2024 2:00:00 PM#)
+        MakeFile(Path.Combine(Src, "sub2", "h.jpg"), #3/2/2024 3:00:00 PM#)
         Try
             Run(f)
+            ' The folder rows of sub and sub2, of two files each, are checked as a whole
+            Dim Folders As List(Of exItem) = f.ListBox1.Items.OfType(Of exItem).Where(Function(x) x.Tag = "<dir>" And x.Key = "2").ToList
+            Assert.Equal(2, Folders.Count)
+            Folders.ForEach(Sub(x) f.ListBox1.SetItemChecked(f.ListBox1.Items.IndexOf(x), True))
             f.ListBox1.SetItemChecked(f.ListBox1.Items.IndexOf(f.ListBox1.Items.OfType(Of exItem).Single(Function(x) x.Key.EndsWith("d.jpg"))), False)
             f.RadioTransfert.Checked = True
             Run(f)
             Dim Day As String = Path.Combine(Dest, "2024", "03-02")
             Assert.True(File.Exists(Path.Combine(Day, "b.jpg")))
+            Assert.True(File.Exists(Path.Combine(Day, "h.jpg")))
             Assert.False(File.Exists(Path.Combine(Day, "d.jpg")))
             Assert.True(File.Exists(Path.Combine(Src, "b.jpg")))
             Assert.Contains("02/03/2024 11:00:00 b.jpg", File.ReadAllText(Path.Combine(Day, "__Files.cpd")))
