@@ -307,11 +307,11 @@ Err_Handler:
 
     Private Sub CbbSource_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CbbSource.SelectedIndexChanged
         ' Only a change made by the user is acted on. UpdateDirInfos sets cbb.Text itself, and
-        ' reacting to that would loop.
-        If CbbSource.Focused Then
+        ' reacting to that would loop. Under Mono a combo whose list is opened takes no focus.
+        If CbbSource.Focused Or CbbSource.DroppedDown Then
             Dim s As String = CbbSource.Text
-            ' Item 0 opens the folder dialog. Cancelling puts back the previous text.
-            If s = CbbSource.Items(0).ToString Then
+            ' The browse entry opens the folder dialog. Cancelling puts back the previous text.
+            If s = BROWSE_ITEM Then
                 FolderBrowserDialog1.SelectedPath = getExistDir(CbbSource.OldText)
                 Dim res As DialogResult = FolderBrowserDialog1.ShowDialog(Me)
                 If res = Windows.Forms.DialogResult.OK Then
@@ -328,9 +328,9 @@ Err_Handler:
    
 
     Private Sub CbbDest_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CbbDest.SelectedIndexChanged
-        If CbbDest.Focused Then
+        If CbbDest.Focused Or CbbDest.DroppedDown Then
             Dim s As String = CbbDest.Text
-            If s = CbbDest.Items(0).ToString = True Then
+            If s = BROWSE_ITEM Then
                 FolderBrowserDialog1.SelectedPath = getExistDir(CbbDest.OldText)
                 Dim res As DialogResult = FolderBrowserDialog1.ShowDialog(Me)
                 If res = Windows.Forms.DialogResult.OK Then

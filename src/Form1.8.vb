@@ -3,9 +3,14 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    ' The combos' entry that opens the folder dialog: ComboBoxEx neither loads nor removes a "<" text
+    Const BROWSE_ITEM As String = "<Parcourir...>"
+
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         CbbSource.LoadItems()
         CbbDest.LoadItems()
+        CbbSource.Items.Add(BROWSE_ITEM)
+        CbbDest.Items.Add(BROWSE_ITEM)
         ComboBoxFiltre.LoadItems()
         ComboBoxFiltreExclude.LoadItems()
         UpdateDirInfos(CbbSource, regGetValue("Source"))
@@ -21,6 +26,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        CbbSource.Items.Remove(BROWSE_ITEM)
+        CbbDest.Items.Remove(BROWSE_ITEM)
         CbbSource.SaveItems()
         CbbDest.SaveItems()
         ComboBoxFiltre.SaveItems()

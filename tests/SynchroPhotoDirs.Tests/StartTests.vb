@@ -42,10 +42,26 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub ChooseSource_TheDialogAnsweredSetsTheSourceAndItsDriveLabel()
+    Public Sub ChooseSource_TheDialogAnsweredSetsTheSourceAndItsDriveLabel_AndTheListChoosesAnyFolderOfTheHistory()
         Dim Src As String = NewDir()
+        Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\SyncroPhotoDirs")
+        reg.SetValue("Sources.count", "1")
+        reg.SetValue("Sources.0", Path.Combine(Src, "card2"))
+        reg.SetValue("Sources.1", Path.Combine(Src, "card1"))
+        reg.Close()
         Dim f As Form1 = StartForm()
         Try
+            ' Picked from the open list: the second folder, the first one, then the browse entry,
+            ' whose folder dialog is cancelled
+            Using Answering("Cancel")
+                f.CbbSource.DroppedDown = True
+                f.CbbSource.SelectedIndex = 1
+                f.CbbSource.SelectedIndex = 0
+                Assert.Equal(Path.Combine(Src, "card1"), f.regGetValue("Source"))
+                f.CbbSource.SelectedItem = "<Parcourir...>"
+                f.CbbSource.DroppedDown = False
+            End Using
+            Assert.Equal(Path.Combine(Src, "card1"), f.CbbSource.Text)
             f.CbbSource.Text = Path.Combine(Src, "absent")
             f.LabelDetect.Text = ""
             Using Answering("OK")
