@@ -45,6 +45,7 @@ Public Class StartTests
     Public Sub ChooseSource_TheDialogAnsweredSetsTheSourceAndItsDriveLabel_AndTheListChoosesAnyFolderOfTheHistory()
         Dim Src As String = NewDir()
         Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\SyncroPhotoDirs")
+        reg.SetValue("Source", "")
         reg.SetValue("Sources.count", "1")
         reg.SetValue("Sources.0", Path.Combine(Src, "card2"))
         reg.SetValue("Sources.1", Path.Combine(Src, "card1"))
