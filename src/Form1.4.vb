@@ -468,11 +468,10 @@ Partial Public Class Form1
                             If obj IsNot Nothing Then
                                 If LCase(obj.Key) = LCase(cheminComplet) Then                  ' fichier à supprimer
 
-                                    ' Key equal to Tag means source and archive are the same
-                                    ' path, so the row is relabelled and unchecked instead of
-                                    ' deleting the file. This test is case-sensitive, unlike
-                                    ' the one above.
-                                    If obj.Key <> obj.Tag Then
+                                    ' Key equal to Tag, whatever the letter case, means source
+                                    ' and archive are the same path, so the row is relabelled
+                                    ' and unchecked instead of deleting the file.
+                                    If LCase(obj.Key) <> LCase(obj.Tag) Then
 
 
                                         If bToCopy Then

@@ -136,6 +136,17 @@ Public Class ClassementTests
             Assert.False(File.Exists(Path.Combine(Src, "a.jpg")))
             Assert.True(File.Exists(Path.Combine(Dest, "2024", "03-01 Anniversaire", "a.jpg")))
             Assert.True(File.Exists(Path.Combine(Src, "c.mov")))
+
+            ' The archive's day folder as the source, under a name of other letter case: its
+            ' files are the archive's own, and stay
+            Dim Other As String = Dest.Replace("spd-", "SPD-")
+            Process.Start(New ProcessStartInfo("ln", "-s """ & Dest & """ """ & Other & """") With {.UseShellExecute = False}).WaitForExit()
+            f.UpdateDirInfos(f.CbbSource, Path.Combine(Other, "2024", "03-01 Anniversaire"), True)
+            f.RadioDeplacer.Checked = True
+            Run(f)
+            f.RadioTransfert.Checked = True
+            Run(f)
+            Assert.True(File.Exists(Path.Combine(Dest, "2024", "03-01 Anniversaire", "a.jpg")))
         Finally
             CloseForm(f)
         End Try
