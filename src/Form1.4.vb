@@ -335,9 +335,8 @@ Partial Public Class Form1
 
 
                     ' FILES_TXT in the destination day folder lists names to keep out. It is
-                    ' read once per folder and cached in strLastFiles, keyed by sLastDir.
-                    ' InStr is a plain substring test, so a name found anywhere in that text
-                    ' counts as listed.
+                    ' read once per folder and cached in strLastFiles, keyed by sLastDir. A
+                    ' name counts as listed when a line of that text records it.
                     If CheckBoxExclure.Checked Then
                         Dim strCheckFilesText As String = Path.Combine(strDirDest, FILES_TXT)
 
@@ -346,7 +345,7 @@ Partial Public Class Form1
                             sLastDir = strCheckFilesText
                         End If
 
-                        bKeepFile = InStr(strLastFiles, Path.GetFileName(cheminComplet)) > 0
+                        bKeepFile = ListFilePos(strLastFiles, Path.GetFileName(cheminComplet)) > 0
 
 
                     End If

@@ -250,7 +250,7 @@ Partial Public Class Form1
                 ' Only files not yet in the list are added, so an existing line keeps its first
                 ' recorded date as the reference; the list file and the redate file are never
                 ' listed.
-                If (InStr(1, cFiles, " " & FileName & vbCrLf) = 0) And FullPath <> ValFilePath And LCase(FileName) <> LCase(REDATE_INI) Then
+                If (ListFilePos(cFiles, FileName) = 0) And FullPath <> ValFilePath And LCase(FileName) <> LCase(REDATE_INI) Then
 
                     If Not bFurtif Then
                         Lst.Items.Add(New exItem(fi.LastWriteTime & " " & FullPath, FullPath, fi.LastWriteTime))
@@ -341,7 +341,7 @@ Partial Public Class Form1
 
             If FileName1 <> LCase(FILES_TXT) And FileName1 <> LCase(REDATE_INI) Then
 
-                xPos = InStr(1, cFiles, " " & FileName & vbCrLf)
+                xPos = ListFilePos(cFiles, FileName)
 
                 If xPos > 0 Then
 

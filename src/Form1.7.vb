@@ -28,6 +28,13 @@ Partial Public Class Form1
         Return False
     End Function
 
+    ' Position (depuis 1) de l'espace qui précède FileName sur sa propre ligne "date heure nom" de la
+    ' liste cFiles (FILES_TXT), ou 0 si aucune ligne ne porte ce nom
+    Function ListFilePos(ByVal cFiles As String, ByVal FileName As String) As Integer
+        Dim m = System.Text.RegularExpressions.Regex.Match(cFiles, "(?m)(?<=^\S+ \S+) " & System.Text.RegularExpressions.Regex.Escape(FileName) & "\r$")
+        Return IIf(m.Success, m.Index + 1, 0)
+    End Function
+
     Function QuoFile(ByVal FileName As String) As String
         Return Chr(34) & FileName & Chr(34)
     End Function

@@ -51,6 +51,8 @@ Public Class DateTests
     Public Sub RecordDates_OfAFileAddedByHand()
         Dim f As Form1 = Archive()
         Try
+            ' "a c.jpg", recorded first, ends with the name of c.jpg
+            MakeFile(Path.Combine(Day, "a c.jpg"), #3/1/2024 7:00:00 AM#)
             MakeFile(Path.Combine(Day, "c.jpg"), #3/1/2024 8:00:00 AM#)
             f.Button4.PerformClick()
             Assert.Contains("01/03/2024 08:00:00 c.jpg", File.ReadAllText(Path.Combine(Day, "__Files.cpd")))
@@ -62,6 +64,8 @@ Public Class DateTests
 
     <Fact>
     Public Sub Redate_MinutesBetweenTwoDates_AShift_AndANewDateFromAReferenceFile()
+        ' Recorded before a.jpg, whose name it ends with
+        MakeFile(Path.Combine(Day, "0 a.jpg"), #3/1/2024 8:00:00 AM#)
         Dim f As Form1 = Archive()
         Try
             f.MaskedTextBox1.Text = "01/03/2024 10:00"
