@@ -371,6 +371,8 @@ Err_Handler:
     End Sub
 
     Public Function getFileFromList2() As String
+        ' With nothing selected, or a folder row, the error is ignored and nothing is returned.
+        On Error Resume Next
         Dim e As exItem = ListBox2.SelectedItem
         getFileFromList2 = e.Key
     End Function
