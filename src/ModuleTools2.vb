@@ -67,8 +67,8 @@ Module ModuleTools2
     '--------------------------------------------------------------
     Public Function MinExceptZero(ByVal v1 As VariantType, ByVal v2 As VariantType) As VariantType
         On Error Resume Next
-        If v1 = VariantType.Empty And v2 <> VariantType.Empty Then MinExceptZero = v2
-        If v2 = VariantType.Empty And v1 <> VariantType.Empty Then MinExceptZero = v1
+        If v1 = VariantType.Empty And v2 <> VariantType.Empty Then Return v2
+        If v2 = VariantType.Empty And v1 <> VariantType.Empty Then Return v1
         If v1 > v2 Then
             MinExceptZero = v2
         Else
@@ -99,7 +99,7 @@ Module ModuleTools2
         Dim pe As Integer
         Dim p1 As Integer
         getValue = ""
-        p = InStr(1, Cmd, nm & "=", CompareMethod.Text)
+        p = InStr(1, " " & Cmd, " " & nm & "=", CompareMethod.Text)
         If p Then
             pe = InStr(p + 1, Cmd, " ")
             If pe = 0 Then pe = Len(Cmd) + 1
@@ -252,7 +252,7 @@ Module ModuleTools2
         Loop While i
         Do
             i = InStr(i + 1, s, "'")
-            If i > 0 And i < Len(s) Then
+            If i > 1 And i < Len(s) Then
                 If LCase(Mid(s, i - 1, 1)) = "d" Then
                     Mid(s, i - 1, 1) = LCase(Mid(s, i - 1, 1))
                     Mid(s, i + 1, 1) = UCase(Mid(s, i + 1, 1))
