@@ -503,7 +503,7 @@ Module ModuleTools2
         Return t
     End Function
     Public Sub FilePut(pth As String, buf As String, Optional Encoding As String = "ISO-8859-15")
-        Dim w As System.IO.StreamWriter
+        Dim w As System.IO.StreamWriter = Nothing
         Dim fe As Boolean
         Dim at As System.IO.FileAttributes
         fe = System.IO.File.Exists(pth)
@@ -513,15 +513,17 @@ Module ModuleTools2
             at = System.IO.File.GetAttributes(pth)
             System.IO.File.SetAttributes(pth, IO.FileAttributes.Normal)
         End If
-        If Encoding = "" Then
-            w = New System.IO.StreamWriter(pth, False, System.Text.Encoding.Default)
-        Else
-            w = New System.IO.StreamWriter(pth, False, System.Text.Encoding.GetEncoding("ISO-8859-15"))
-        End If
-        w.Write(buf)
-        w.Close()
-        w = Nothing
-        If fe Then System.IO.File.SetAttributes(pth, at)
+        Try
+            If Encoding = "" Then
+                w = New System.IO.StreamWriter(pth, False, System.Text.Encoding.Default)
+            Else
+                w = New System.IO.StreamWriter(pth, False, System.Text.Encoding.GetEncoding("ISO-8859-15"))
+            End If
+            w.Write(buf)
+        Finally
+            If w IsNot Nothing Then w.Close()
+            If fe Then System.IO.File.SetAttributes(pth, at)
+        End Try
     End Sub
     Public Function AppPath() As String
         Dim d As String
