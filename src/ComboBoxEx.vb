@@ -121,7 +121,7 @@ Public Class ComboBoxEx
     Private Sub RegCreate()
         If m_RegAppName <> "" Then
             Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
-            reg.CreateSubKey(m_RegAppName)
+            reg.CreateSubKey(m_RegAppName).Close()
             reg.Close()
         End If
     End Sub
