@@ -560,8 +560,8 @@ Partial Public Class Form1
             ListBox1.Items.Add("Exclus      :" & i)
         End If
 
-        If CntNotMove > 0 Then
-            ListBox1.Items.Add("Non copiés  :" & CntNotMove)
+        If CntNotCopy > 0 Then
+            ListBox1.Items.Add("Non copiés  :" & CntNotCopy)
         End If
         If CntNotDeleted > 0 Then
             ListBox1.Items.Add("Non effacés :" & CntNotDeleted)
