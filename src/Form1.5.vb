@@ -363,17 +363,21 @@ Partial Public Class Form1
                     ' applying the same number of minutes twice gives the same result.
                     Dim dateModif As Date = DateAdd("n", NbMin, CDate(ymd))
 
-                    ' Files already at the target date are skipped and not counted.
+                    ' Files already at the target date are skipped and not counted, and so are
+                    ' files whose date cannot be written; fi keeps the date read before.
                     If dateModif <> fi.LastWriteTime Then
+                        Err.Clear()
+                        File.SetLastWriteTime(FullFilePath, dateModif)
+                        If Err.Number = 0 Then
 
-                        ' The minutes stored in the redate file come from the text box, not from
-                        ' the NbMin argument.
-                        WritePrivateProfileString("Files", FileName, TextBoxNbMin.Text, iniFile)
+                            ' The minutes stored in the redate file come from the text box, not
+                            ' from the NbMin argument.
+                            WritePrivateProfileString("Files", FileName, TextBoxNbMin.Text, iniFile)
 
-                        ListBox2.Items.Add(New exItem(FullFilePath & " " & fi.LastWriteTime & " --> " & dateModif, FullFilePath, fi.LastWriteTime, dateModif))
-                        fi.LastWriteTime = dateModif
-                        numFichier = numFichier + 1
+                            ListBox2.Items.Add(New exItem(FullFilePath & " " & fi.LastWriteTime & " --> " & dateModif, FullFilePath, fi.LastWriteTime, dateModif))
+                            numFichier = numFichier + 1
 
+                        End If
                     End If
 
                 End If
