@@ -1,6 +1,0 @@
-Imports System.Security.Permissions
-Imports System.Threading
-Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
-
-End Class
