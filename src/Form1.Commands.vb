@@ -32,7 +32,7 @@ Partial Public Class Form1
         CbbDest.SaveItems()
         ComboBoxFiltre.SaveItems()
         ComboBoxFiltreExclude.SaveItems()
-        cf.ProcessTerminateAll()
+        Explorers.ProcessTerminateAll()
         ep.StopDetection()
     End Sub
 
@@ -53,11 +53,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        cf.ProcessCreate(CbbSource.Text)
+        Explorers.ProcessCreate(CbbSource.Text)
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        cf.ProcessCreate(CbbDest.Text)
+        Explorers.ProcessCreate(CbbDest.Text)
     End Sub
 
     Private Sub ButtonStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonStop.Click
@@ -113,7 +113,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button9_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        cf.btnExClose()
+        Explorers.btnExClose()
     End Sub
 
     '--- Date / Heure -------------------------------------------------------------------------
@@ -134,9 +134,9 @@ Partial Public Class Form1
 
     Private Sub ButtonShowDir2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonShowDir2.Click
         If TypeOf ListBox2.SelectedItem Is exItem Then
-            cf.ProcessCreate("/select, " & Path.Combine(LabelPath.Text, getFileFromList2()))
+            Explorers.ProcessCreate("/select, " & Path.Combine(LabelPath.Text, getFileFromList2()))
         Else
-            cf.ProcessCreate(LabelPath.Text)
+            Explorers.ProcessCreate(LabelPath.Text)
         End If
     End Sub
 
@@ -201,7 +201,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button10_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
-        cf.ProcessCreate(AppPath())
+        Explorers.ProcessCreate(AppPath())
     End Sub
 
 End Class

@@ -507,7 +507,7 @@ Err_Handler:
     End Sub
 
     Private Sub Button6_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        cf.ProcessCreate("/select, d:\@Photos\2009\01-09 Lunettes\IMG_3528.JPG")
+        Explorers.ProcessCreate("/select, d:\@Photos\2009\01-09 Lunettes\IMG_3528.JPG")
     End Sub
 
     Private Sub ep_Notification(ByVal Type As String, ByVal Name As String, ByVal Caption As String, ByVal Drive As String) Handles ep.Notification

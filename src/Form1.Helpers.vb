@@ -154,7 +154,7 @@ Partial Public Class Form1
         Dim FileName As String = getFileFromList(bDest, Nothing)
         If Not File.Exists(FileName) Then Exit Sub
         If bDir Then
-            cf.ProcessCreate("/select, " & FileName)
+            Explorers.ProcessCreate("/select, " & FileName)
         Else
             Process.Start("explorer.exe", QuoFile(FileName))
         End If

@@ -66,7 +66,7 @@ Partial Public Class Form1
     ''' myProc stays Nothing until a process is assigned, so callers must check it before use.
     ''' </summary>
     Private myProc As Process = Nothing
-    Dim cf As New Finlly
+    Dim Explorers As New ExplorerWindows
 
     Private m_Type As String
     Private m_Name As String
@@ -77,7 +77,7 @@ Partial Public Class Form1
 #End Region
 
     ''' <summary>
-    ''' The field initializers for ep, myComINI and cf have already run when this body starts, but
+    ''' The field initializers for ep, myComINI and Explorers have already run when this body starts, but
     ''' every control declared below stays Nothing until InitializeComponent returns, so no field
     ''' initializer or code placed before this call may touch a control.
     ''' </summary>

@@ -39,13 +39,13 @@ Public Class DriveTests
     <Fact>
     Public Sub Explorer_OneWindowPerFolder_AllClosedAtTheEnd()
         Dim Photo As String = MakeFile(Path.Combine(NewDir(), "a.jpg"), Now)
-        Dim cf As New Finlly
+        Dim Explorer As New ExplorerWindows
         Dim Before As Integer = Explorers()
-        Quietly(Sub() cf.ProcessCreate("/select, " & Photo))
+        Quietly(Sub() Explorer.ProcessCreate("/select, " & Photo))
         Assert.Equal(Before + 1, Explorers())
-        Quietly(Sub() cf.ProcessCreate("/select, " & Photo))
+        Quietly(Sub() Explorer.ProcessCreate("/select, " & Photo))
         Assert.Equal(Before + 1, Explorers())
-        cf.ProcessTerminateAll()
+        Explorer.ProcessTerminateAll()
         Assert.Equal(Before, Explorers())
     End Sub
 

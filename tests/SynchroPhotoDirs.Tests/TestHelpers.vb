@@ -52,12 +52,12 @@ Module TestHelpers
         Return t
     End Function
 
-    ' The explorer windows (stand-ins) running, as Finlly lists them
+    ' The explorer windows (stand-ins) running, as ExplorerWindows lists them
     Function Explorers() As Integer
-        Return New Finlly().getProcessIdList().Count
+        Return New ExplorerWindows().getProcessIdList().Count
     End Function
 
-    ' Finlly prints while it waits for a new window
+    ' ExplorerWindows prints while it waits for a new window
     Sub Quietly(a As Action)
         Dim Out As TextWriter = Console.Out
         Console.SetOut(TextWriter.Null)

@@ -8,7 +8,7 @@ Imports System.Threading
 ''' Opens explorer windows per folder and remembers each by its process's WMI CreationDate, not its
 ''' ProcessId. ht maps a folder path to that date string.
 ''' </summary>
-Public Class Finlly
+Public Class ExplorerWindows
 
     Private l As New List(Of s)
     Private ht As New Hashtable
