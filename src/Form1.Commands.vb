@@ -112,7 +112,7 @@ Partial Public Class Form1
         SplitPos()
     End Sub
 
-    Private Sub Button9_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         Explorers.btnExClose()
     End Sub
 
@@ -200,7 +200,7 @@ Partial Public Class Form1
         ChargerLogs(ListBoxLogs.Text)
     End Sub
 
-    Private Sub Button10_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         Explorers.ProcessCreate(AppPath())
     End Sub
 

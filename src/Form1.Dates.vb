@@ -755,7 +755,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles ButtonShowDest.Click
+    Private Sub ButtonShowDest_Click(sender As Object, e As EventArgs) Handles ButtonShowDest.Click
         ShowFileFromList(True, False)
     End Sub
 

@@ -506,7 +506,7 @@ Err_Handler:
         ImageTraitement()
     End Sub
 
-    Private Sub Button6_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Explorers.ProcessCreate("/select, d:\@Photos\2009\01-09 Lunettes\IMG_3528.JPG")
     End Sub
 
@@ -515,7 +515,7 @@ Err_Handler:
         m_Name = Name
         m_Caption = Caption
         m_Drive = Drive
-        m_Notifiation = True
+        m_Notification = True
     End Sub
     Sub Ep_Notification2(ByVal Type As String, ByVal Name As String, ByVal Caption As String, ByVal Drive As String)
         On Error Resume Next
@@ -564,7 +564,7 @@ Err_Handler:
 
     End Sub
 
-    Private Sub SplitContainer1_Panel1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles SplitContainer1.Paint
+    Private Sub SplitContainer1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles SplitContainer1.Paint
 
     End Sub
 
@@ -575,8 +575,8 @@ Err_Handler:
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
-        If m_Notifiation Then
-            m_Notifiation = False
+        If m_Notification Then
+            m_Notification = False
             ' The timer is stopped while the notification is processed so a tick cannot start a
             ' second run, for example while a message box from UpdateDirInfos is open.
             Timer1.Enabled = False
@@ -716,14 +716,14 @@ Err_Handler:
     Private Sub ButtonInv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonInv.Click
         CheckAllItems("I")
     End Sub
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonShowSrcDir.Click
+    Private Sub ButtonShowSrcDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonShowSrcDir.Click
         ' The button stays disabled while the folder is shown, so repeated clicks are ignored.
         ButtonShowSrcDir.Enabled = False
         ShowFileFromList(False, True)
         ButtonShowSrcDir.Enabled = True
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonShowDestDir.Click
+    Private Sub ButtonShowDestDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonShowDestDir.Click
         ButtonShowDestDir.Enabled = False
         ShowFileFromList(True, True)
         ButtonShowDestDir.Enabled = True

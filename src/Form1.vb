@@ -72,7 +72,7 @@ Partial Public Class Form1
     Private m_Name As String
     Private m_Caption As String
     Private m_Drive As String
-    Private m_Notifiation As Boolean
+    Private m_Notification As Boolean
 
 #End Region
 
