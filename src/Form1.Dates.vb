@@ -63,15 +63,15 @@ Partial Public Class Form1
 
                 ButtonNewDescOK.Enabled = False
 
-                Dim inifile As String = Path.Combine(Dr, FILES_TXT)
+                Dim ValFilePath As String = Path.Combine(Dr, FILES_TXT)
 
-                Content = FileGet(inifile, "ISO-8859-15")
+                Content = FileGet(ValFilePath, "ISO-8859-15")
 
                 ' An empty list file is built without messages, since bFurtif is True, and then
                 ' read again.
                 If Len(Content) = 0 Then
                     EnregistrerDates(Dr, lb, True)
-                    Content = FileGet(inifile, "ISO-8859-15")
+                    Content = FileGet(ValFilePath, "ISO-8859-15")
                 End If
 
                 'Content est chargé
@@ -81,10 +81,7 @@ Partial Public Class Form1
                     RefreshNbMin()
                 End If
 
-                Dim Temp As Single = DateAndTime.Timer
                 files = System.IO.Directory.GetDirectories(Dr)
-
-                Dim SubInfo As Single = DateAndTime.Timer
 
                 ' Ajout des sous-dossiers
                 gNoResetDates = True
@@ -100,8 +97,6 @@ Partial Public Class Form1
                 gNoResetDates = False
 
                 Dim cText1 As String = ""
-
-                SubInfo = DateAndTime.Timer
 
                 Dim NameList As New Dictionary(Of String, exItem)
 
@@ -135,29 +130,29 @@ Partial Public Class Form1
                             ' is newer than its recorded date.
                             Dim DiffHeure As Long = DateDiff("s", ftsaved, fi.LastWriteTime)
 
-                            Dim exCtrl As String = ""
+                            Dim SortKey As String = ""
 
                             ' The 14-digit timestamp has a fixed width, so sorting these keys as
                             ' text sorts by file date, and files with the same date are then
                             ' sorted by name.
                             If RadioClassByFiledate.Checked Then
-                                exCtrl = Format(fi.LastWriteTime, "yyyyMMddHHmmss") & cText1
-                                'Classement par filedate = exCtrl est trié sur filedate puis filename
+                                SortKey = Format(fi.LastWriteTime, "yyyyMMddHHmmss") & cText1
+                                'Classement par filedate = SortKey est trié sur filedate puis filename
                             Else
-                                exCtrl = cText1
+                                SortKey = cText1
                                 'Classement par filename
                             End If
 
                             If (DiffHeure = 0) Then
                                 ' If the list file holds the same name twice, the later line
                                 ' replaces the earlier entry.
-                                NameList(exCtrl) = New exItem(fi.LastWriteTime & " " & cText1, cText1, fi.LastWriteTime, "")
+                                NameList(SortKey) = New exItem(fi.LastWriteTime & " " & cText1, cText1, fi.LastWriteTime, "")
                             Else
 
                                 ' The label shows the recorded date only when its day differs from
                                 ' the current one, then the gap in minutes with its sign; a gap of
                                 ' -5400 seconds gives "- 90 min.".
-                                NameList(exCtrl) = New exItem(fi.LastWriteTime & " " & cText1 & " (" & IIf(ymd <> Strings.Left(fi.LastWriteTime, 10), ymd & " ", "") & h & " " & IIf(DiffHeure < 0, "-", "+") & " " & Format(Math.Abs(DiffHeure) / 60, "0") & " min.)", cText1, (ymd & " " & h), fi.LastWriteTime)
+                                NameList(SortKey) = New exItem(fi.LastWriteTime & " " & cText1 & " (" & IIf(ymd <> Strings.Left(fi.LastWriteTime, 10), ymd & " ", "") & h & " " & IIf(DiffHeure < 0, "-", "+") & " " & Format(Math.Abs(DiffHeure) / 60, "0") & " min.)", cText1, (ymd & " " & h), fi.LastWriteTime)
 
                             End If
 
@@ -317,13 +312,10 @@ Partial Public Class Form1
         Dim cFiles = FileGet(ValFilePath, "ISO-8859-15")
 
         Dim xPos As Integer
-        Dim xAfter As Integer
         Dim xBefore As Integer
         Dim numFichier As Integer
 
-        xAfter = 0
         numFichier = 0
-        x = New exItem
 
         bStop = False
 
@@ -352,12 +344,9 @@ Partial Public Class Form1
 
                     If xBefore = 2 Then xBefore = 1
 
-                    xAfter = InStr(xBefore, cFiles, vbCrLf)
-
                     ' This is the recorded "date time" text between the line start and the space
                     ' before the name.
                     Dim ymd = Mid$(cFiles, xBefore, xPos - xBefore)
-                    Dim ymdlong = Mid$(cFiles, xBefore, xAfter - xBefore)
 
                     ' The shift is added to the recorded date, not to the current file date, so
                     ' applying the same number of minutes twice gives the same result.
@@ -434,8 +423,6 @@ Partial Public Class Form1
     Private Sub Button12_Click(sender As Object, e As EventArgs)
 
         Dim rep As DialogResult
-
-        Dim RegDirDates As String = regGetValue("DirDates")
 
         FolderBrowserDialog1.SelectedPath = getExistDir(DirDates)
         rep = FolderBrowserDialog1.ShowDialog(Me)
@@ -532,7 +519,6 @@ Partial Public Class Form1
 
         On Error Resume Next
 
-        Dim cText1 As String = ""
         Dim x As exItem
 
         keyList.Clear()
@@ -594,16 +580,12 @@ Partial Public Class Form1
 
         On Error Resume Next
 
-        Dim cText1 As String = ""
-        Dim x As exItem 'generic item
-
         keyList.Clear()
 
         For I = 0 To lb.Items.Count - 1
 
             On Error Resume Next
 
-            x = Nothing
             If lb.GetSelected(I) Then
                 keyList.Add(lb.Items.Item(I).ToString)
             End If
@@ -642,8 +624,6 @@ Partial Public Class Form1
     Sub AppliquerDecalageEx(ByVal Nb As Integer)
 
         MouseOff(False, False, False)
-
-        Dim keyList As New List(Of String)
 
         'Application du nouveau décalage:
         AppliquerDecalage(Nb)
@@ -699,7 +679,6 @@ Partial Public Class Form1
 
             Else
                 Dim itemvalue1 As String = getFileFromList(False, ListBox1.Items(e.Index))
-                Dim itemvalue2 As String = getFileFromList(True, ListBox1.Items(e.Index))
                 If itemvalue1 = "" Then
                     ' Items with no file behind them cannot be checked and are not counted.
                     e.NewValue = CheckState.Unchecked
@@ -728,15 +707,15 @@ Partial Public Class Form1
 
     Sub EnableShowSrcDest()
         If bGen = False Then
-            Dim vdest As String = getFileFromList(False, Nothing)
-            Dim vsrc As String = getFileFromList(True, Nothing)
+            Dim vsrc As String = getFileFromList(False, Nothing)
+            Dim vdest As String = getFileFromList(True, Nothing)
 
-            ButtonShowSrc.Enabled = vdest <> "" And File.Exists(vdest)
-            ButtonShowDest.Enabled = vsrc <> "" And File.Exists(vsrc)
+            ButtonShowSrc.Enabled = vsrc <> "" And File.Exists(vsrc)
+            ButtonShowDest.Enabled = vdest <> "" And File.Exists(vdest)
             ButtonShowSrcDir.Enabled = ButtonShowSrc.Enabled
             ButtonShowDestDir.Enabled = ButtonShowDest.Enabled
 
-            If vsrc = "<dir>" Then
+            If vdest = "<dir>" Then
                 ShowFile(2)
             Else
                 ShowFile(1)

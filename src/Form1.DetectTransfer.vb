@@ -8,17 +8,17 @@ Partial Public Class Form1
         Dim REPERTOIRE_SOURCE As String = CbbSource.Text ' répertoire contenant une date d'accnaissance
         Dim REPERTOIRE_DESTINATION As String = CbbDest.Text
         Dim strDuplicateDir As String = ""
-        Dim strStrRepDest As String = ""
+        Dim strRepDest As String = ""
         Dim strDateLastDir As String = ""
-        Dim i As Integer = 0
-        Dim dCopy As New Dictionary(Of String, String)
-        Dim dCopyExt As New Dictionary(Of String, String)
+        Dim CntExcluded As Integer = 0
+        Dim dNewExt As New Dictionary(Of String, String)
+        Dim dRecordDirs As New Dictionary(Of String, String)
         Dim dMoveManually As Dictionary(Of String, String)
         Dim strExt As String
         Dim Items As List(Of String)
         Dim strDirTrans As String
 
-        Dim lngLoop As Integer
+        Dim OptionWidth As Integer
 
         Dim t As DateTime
 
@@ -136,14 +136,14 @@ Partial Public Class Form1
         ListBox1.Items.Add("                  " & CbbDest.Text)
         ' Option labels are padded or cut to 53 characters so the " : Oui/Non" columns line
         ' up.
-        lngLoop = 53
+        OptionWidth = 53
 
-        ListBox1.Items.Add(Strings.Left(CheckBoxVoirExist.Text & Space(lngLoop), lngLoop) & " : " & IIf(CheckBoxVoirExist.Checked, "Oui", "Non"))
-        ListBox1.Items.Add(Strings.Left(CheckBoxExclure.Text & Space(lngLoop), lngLoop) & " : " & IIf(CheckBoxExclure.Checked, "Oui", "Non"))
-        ListBox1.Items.Add(Strings.Left(CheckBoxNoSubDirs.Text & Space(lngLoop), lngLoop) & " : " & IIf(CheckBoxNoSubDirs.Checked, "Oui", "Non"))
+        ListBox1.Items.Add(Strings.Left(CheckBoxVoirExist.Text & Space(OptionWidth), OptionWidth) & " : " & IIf(CheckBoxVoirExist.Checked, "Oui", "Non"))
+        ListBox1.Items.Add(Strings.Left(CheckBoxExclure.Text & Space(OptionWidth), OptionWidth) & " : " & IIf(CheckBoxExclure.Checked, "Oui", "Non"))
+        ListBox1.Items.Add(Strings.Left(CheckBoxNoSubDirs.Text & Space(OptionWidth), OptionWidth) & " : " & IIf(CheckBoxNoSubDirs.Checked, "Oui", "Non"))
         ListBox1.Items.Add("--------------------------------------------------------------------")
 
-        Dim idx3 As Integer = -1
+        Dim idxRoot As Integer = -1
 
         If Not CheckBoxNoSubDirs.Checked Then
             Dirs = Directory.GetDirectories(REPERTOIRE_SOURCE, "*", SearchOption.AllDirectories)
@@ -154,25 +154,25 @@ Partial Public Class Form1
             ' root. For example, 3 subfolders give indexes 0 to 3, with the root at 3. With
             ' subfolders turned off, Dirs holds only the root.
             ReDim Preserve Dirs(Dirs.Count)
-            idx3 = Dirs.Count - 1
+            idxRoot = Dirs.Count - 1
         Else
             ReDim Preserve Dirs(0)
-            idx3 = 0
+            idxRoot = 0
         End If
 
-        Dirs(idx3) = REPERTOIRE_SOURCE
+        Dirs(idxRoot) = REPERTOIRE_SOURCE
 
         ' Sorting puts the root, a prefix of every subfolder path, first, and lists parents
         ' before children.
         Array.Sort(Dirs)
 
-        Dim dFiles As New Dictionary(Of String, String)
+        Dim dFileExt As New Dictionary(Of String, String)
 
         RadioTransfert.Enabled = False
 
         ' With bDemo True, rows and counters are produced but File.Move, File.Copy and
         ' File.Delete are skipped; folders are still created.
-        Dim bDemo As Boolean = 0
+        Dim bDemo As Boolean = False
 
         If bDemo Then
             ListBox1.Items.Add("MODE DEMO !!!!")
@@ -210,7 +210,7 @@ Partial Public Class Form1
                     Exit For
                 End If
 
-                ' Lowercasing keeps ".JPG" and ".jpg" as one key in dFiles and dCopy.
+                ' Lowercasing keeps ".JPG" and ".jpg" as one key in dFileExt and dNewExt.
                 strExt = LCase(Path.GetExtension(cheminComplet))
 
                 ' The include filter must match and the exclude filter must not. Files that
@@ -234,8 +234,8 @@ Partial Public Class Form1
                     strDirDest = ""
 
                     ' inventaire de la liste des extensions :
-                    If Not dFiles.ContainsKey(strExt) Then
-                        dFiles(strExt) = strExt
+                    If Not dFileExt.ContainsKey(strExt) Then
+                        dFileExt(strExt) = strExt
                     End If
 
                     ' MkDir raises an error when the year folder already exists; Resume Next
@@ -247,7 +247,7 @@ Partial Public Class Form1
                     End If
 
 
-                    Dim fileExistAn As Boolean, strDupli As Boolean = False, strAnTrans As String = "", cnt As Integer
+                    Dim fileExistAn As Boolean, bDupli As Boolean = False, strAnTrans As String = "", cnt As Integer
 
                     ' Two passes: cnt starts at -1, so the first pass looks in the folder for
                     ' the day before LastWriteTime and the second (cnt = 0) in the day itself,
@@ -263,21 +263,21 @@ Partial Public Class Form1
                         End If
 
                         If strDateLastDir <> strDirTrans Then
-                            strStrRepDest = Path.Combine(strDateTrans, strDateLastDir)
-                            strDirDest = Path.Combine(REPERTOIRE_DESTINATION, strStrRepDest)
+                            strRepDest = Path.Combine(strDateTrans, strDateLastDir)
+                            strDirDest = Path.Combine(REPERTOIRE_DESTINATION, strRepDest)
 
                             ' modif 2.5.7
                             ' A year that the archive does not hold yet has no day folder.
                             strSecDirs = New String() {}
                             On Error Resume Next
-                            strSecDirs = Directory.GetDirectories(REPERTOIRE_DESTINATION, strStrRepDest & "*")
+                            strSecDirs = Directory.GetDirectories(REPERTOIRE_DESTINATION, strRepDest & "*")
                             On Error GoTo ErrLabel
                             ' si 1 répétoire trouvé
                             If strSecDirs.Count > 0 Then
                                 Dim strTmpLastDir = Path.GetFileName(strSecDirs(0))
                                 If Strings.Left(strTmpLastDir, Len(strDateLastDir)) = strDateLastDir Then
-                                    strStrRepDest = Path.Combine(strDateTrans, strTmpLastDir)
-                                    strDirDest = Path.Combine(REPERTOIRE_DESTINATION, strStrRepDest)
+                                    strRepDest = Path.Combine(strDateTrans, strTmpLastDir)
+                                    strDirDest = Path.Combine(REPERTOIRE_DESTINATION, strRepDest)
                                 End If
                             End If
 
@@ -324,8 +324,8 @@ Partial Public Class Form1
                     ' on them at the end.
                     If strAnTrans <> "" Then
 
-                        If Not dCopyExt.ContainsKey(strAnTrans) Then
-                            dCopyExt(strAnTrans) = strAnTrans
+                        If Not dRecordDirs.ContainsKey(strAnTrans) Then
+                            dRecordDirs(strAnTrans) = strAnTrans
                         End If
 
                     End If
@@ -375,7 +375,7 @@ Partial Public Class Form1
                                                                       IIf(RadioCopier.Checked, "A Copier   ", IIf(Not fileExistAn, "A Déplacer ", "A Effacer  "))) &
                                                             QuoFile(cheminComplet) & " -> " & QuoFile(sCheminDest) & "  " &
                                                             IIf(fileExistAn, "Existe déja", "") &
-                                                            IIf(strDupli, " dans " & strAnTrans, ""),
+                                                            IIf(bDupli, " dans " & strAnTrans, ""),
                                                             cheminComplet,
                                                             sCheminDest),
                                                        bToCopy)
@@ -442,8 +442,8 @@ Partial Public Class Form1
                                 End If
                                 ' suivre les répertoires dans lesquels des photos ont été ajoutées manuellement
                                 If strDirDest <> "" Then
-                                    If Not dCopyExt.ContainsKey(strDirDest) Then
-                                        dCopyExt(strDirDest) = strDirDest
+                                    If Not dRecordDirs.ContainsKey(strDirDest) Then
+                                        dRecordDirs(strDirDest) = strDirDest
                                     End If
                                 End If
                             Else
@@ -451,7 +451,7 @@ Partial Public Class Form1
                             End If
                         Else
                             ' compteur fichiers rejetés pour exclusion
-                            i += 1
+                            CntExcluded += 1
 
                         End If
                     Else
@@ -504,8 +504,8 @@ Partial Public Class Form1
                 Else
 
                     If Not isLike(Path.GetFileName(cheminComplet), ComboBoxFiltreExclude.Text) Then
-                        If Not dCopy.ContainsKey(strExt) Then
-                            dCopy(strExt) = strExt
+                        If Not dNewExt.ContainsKey(strExt) Then
+                            dNewExt(strExt) = strExt
                         End If
                     End If
                 End If
@@ -525,7 +525,7 @@ Partial Public Class Form1
                 ListBox1.Items.RemoveAt(ListBox1.Items.Count - 1)
 
             Else
-                Dim cdItem As New exItem
+                Dim cdItem As exItem
                 cdItem = ListBox1.Items(CountItems - 1)
                 cdItem.Key = ListBox1.Items.Count - CountItems
                 cdItem.Text &= " (" & cdItem.Key & " fichier(s))"
@@ -556,8 +556,8 @@ Partial Public Class Form1
             ListBox1.Items.Add("Effacés     :" & CntDel)
         End If
 
-        If i > 0 Then
-            ListBox1.Items.Add("Exclus      :" & i)
+        If CntExcluded > 0 Then
+            ListBox1.Items.Add("Exclus      :" & CntExcluded)
         End If
 
         If CntNotCopy > 0 Then
@@ -581,18 +581,18 @@ Partial Public Class Form1
 
         Dim strTmp As String
 
-        If dCopy.Count > 0 Then
+        If dNewExt.Count > 0 Then
 
             ComboBoxTypes.Items.Add("<Tous>")
 
             ListBox1.Items.Add("-- Nouveaux types de fichiers détectés -----------------------------")
             strExt = ""
-            Items = dCopy.Keys.ToList
+            Items = dNewExt.Keys.ToList
             Items.Sort()
             Dim strTmpTxt As String, strExtension As String, strType As String
             For Each strExt In Items
 
-                strTmpTxt = dCopy(strExt)
+                strTmpTxt = dNewExt(strExt)
 
                 strTmp = ""
                 strExtension = ExtensionInfos(strTmpTxt, False, strTmp)
@@ -628,23 +628,23 @@ Partial Public Class Form1
         End If
 
 
-        RadioExtensions.Enabled = dCopy.Count > 0 And dFiles.Count > 0
+        RadioExtensions.Enabled = dNewExt.Count > 0 And dFileExt.Count > 0
         ListBox1.Items.Add("--------------------------------------------------------------------")
         ListBox1.SelectedIndex = ListBox1.Items.Count - 1
 
 
-        Dim ListFiles As List(Of String), NbFiles As Long
+        Dim ListDirs As List(Of String), NbFiles As Long
 
         NbFiles = 0
-        ListFiles = dCopyExt.Keys.ToList
-        ListFiles.Sort()
+        ListDirs = dRecordDirs.Keys.ToList
+        ListDirs.Sort()
 
         ListBox1.Items.Add("Nombre de fichiers ajoutés manuellement détectés")
         ' This row gets the total appended once every folder has been counted.
         Dim idxMove As Integer = ListBox1.Items.Count - 1
-        For Each strExt In ListFiles
+        For Each strDir As String In ListDirs
 
-            NbFiles += EnregistrerDates(strExt, ListBox1, True)
+            NbFiles += EnregistrerDates(strDir, ListBox1, True)
 
             ListBox1.SelectedIndex = ListBox1.Items.Count - 1
 
@@ -674,14 +674,14 @@ Partial Public Class Form1
         End If
 
 
-        If dCopy.Count > 0 Then
-            Dim StrFiles As String = IIf(dCopy.Count > 1, "s", "")
+        If dNewExt.Count > 0 Then
+            Dim StrFiles As String = IIf(dNewExt.Count > 1, "s", "")
             ' ComboBoxTypes also holds "<Tous>", so the type count is Items.Count - 1 and is
             ' plural only above 2 items.
             Dim StrTypes As String = IIf(ComboBoxTypes.Items.Count > 2, "s", "")
 
 
-            MsgBox(dCopy.Count & " nouvelle" & StrFiles & " extension" & StrFiles & " de fichier" & StrFiles _
+            MsgBox(dNewExt.Count & " nouvelle" & StrFiles & " extension" & StrFiles & " de fichier" & StrFiles _
                    & " détectée" & StrFiles & " (" & strListExt & ") pour " _
                    & Trim(Str(ComboBoxTypes.Items.Count - 1)) & " type" _
                    & StrTypes & " de fichier" & StrTypes _

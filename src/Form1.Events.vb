@@ -16,17 +16,15 @@ Partial Public Class Form1
 
     Sub ChargerReps(ByVal ref As String, Optional ByVal ChooseDir As String = "")
         'traites la Listbox
-        Dim lspda() As Object
-        Dim Initialement As Integer
-        Dim Cond As Boolean
+        Dim SubDirs() As Object
+        Dim bParent As Boolean
         On Error GoTo Err_Handler
         MouseOff(False, False, False)
-        Initialement = 0
         ' A " <parent>" suffix marks the entry added below that leads back up one level. It is
-        ' stripped to get the real path, and Cond then lets the listing refresh even when that
+        ' stripped to get the real path, and bParent then lets the listing refresh even when that
         ' parent has no subfolders to descend into.
-        Cond = InStr(1, ref, "<parent>", CompareMethod.Text) <> 0
-        If Cond Then
+        bParent = InStr(1, ref, "<parent>", CompareMethod.Text) <> 0
+        If bParent Then
             ref = Replace(ref, " <parent>", "")
 
         End If
@@ -37,21 +35,21 @@ Partial Public Class Form1
 
             Case Else
 
-                lspda = Directory.GetDirectories(ref)
+                SubDirs = Directory.GetDirectories(ref)
         End Select
 
         Dim bContinue As Boolean
         bContinue = True
         Dim i As Integer
         ' A folder with no subfolders, or whose only subfolder is ThumbDir, is a leaf. The current
-        ' listing is kept rather than replaced by an empty one. When ref is empty, lspda stays
+        ' listing is kept rather than replaced by an empty one. When ref is empty, SubDirs stays
         ' Nothing and the lists are still cleared.
-        If (Not lspda Is Nothing) Then
-            If lspda.Count = 0 Then
+        If (Not SubDirs Is Nothing) Then
+            If SubDirs.Count = 0 Then
                 bContinue = False
             Else
-                If lspda.Count = 1 Then
-                    If Path.GetFileName(lspda(0)) = ThumbDir Then
+                If SubDirs.Count = 1 Then
+                    If Path.GetFileName(SubDirs(0)) = ThumbDir Then
                         bContinue = False
                     End If
                 End If
@@ -59,7 +57,7 @@ Partial Public Class Form1
         Else
             bContinue = True
         End If
-        If bContinue Or Cond Then
+        If bContinue Or bParent Then
             LabelRoot.Text = CbbDest.Text
             LabelPath.Text = ref
             ListBox3.Items.Clear()
@@ -73,22 +71,21 @@ Partial Public Class Form1
             ' compared as an exact string with CbbDest.Text.
             If ref <> CbbDest.Text Then
                 ListBox3.Items.Add(Path.GetDirectoryName(ref) & " <parent>")
-                Initialement = 1
             End If
 
-            If (Not lspda Is Nothing) Then
-                If lspda.Count > 0 Then
+            If (Not SubDirs Is Nothing) Then
+                If SubDirs.Count > 0 Then
 
-                    For i = 0 To lspda.Count - 1
-                        If Path.GetFileName(lspda(i)) <> ThumbDir Then
-                            ListBox3.Items.Add(lspda(i))
+                    For i = 0 To SubDirs.Count - 1
+                        If Path.GetFileName(SubDirs(i)) <> ThumbDir Then
+                            ListBox3.Items.Add(SubDirs(i))
                         End If
                     Next
 
                     ' When going up, the folder just left (kept in ListBox3.Tag) is reselected.
                     ' Otherwise ChooseDir, if given, picks the entry to select.
                     For i = 0 To ListBox3.Items.Count - 1
-                        If Cond Then
+                        If bParent Then
                             If ListBox3.Items(i).ToString = ListBox3.Tag Then
                                 ListBox3.SelectedIndex = i
                                 Exit For
@@ -117,9 +114,7 @@ Partial Public Class Form1
 ' Any failure reports the message and still calls MouseOn, so the MouseOff at the top is always
 ' balanced.
 Err_Handler:
-        Dim str As String
-        str = Err.Description
-        MsgBox(str)
+        MsgBox(Err.Description)
         MouseOn()
 
     End Sub
@@ -150,13 +145,11 @@ Err_Handler:
 
             Dim s As String
             Dim tmp As String
-            s = ""
             st = Split(ComboBoxFiltre.Text, ";")
             ' Extensions are listed in alphabetical order.
             Array.Sort(st)
             For Each t In st
-                s = t
-                tmp = s
+                tmp = t
                 key2 = ExtractAtom(tmp, ".") ' extension as key
                 s = "." & tmp
                 infos = ExtensionInfos(s, False, "") 'infos from key
@@ -175,12 +168,10 @@ Err_Handler:
 
             Dim s As String
             Dim tmp As String
-            s = ""
             st = Split(ComboBoxFiltreExclude.Text, ";")
             Array.Sort(st)
             For Each t In st
-                s = t
-                tmp = s
+                tmp = t
                 key2 = ExtractAtom(tmp, ".") ' extension as key
                 s = "." & tmp
                 infos = ExtensionInfos(s, False, "") 'infos from key
@@ -207,21 +198,21 @@ Err_Handler:
     Public Sub UpdateDirInfos(ByVal cbb As ComboBox, ByVal Path As String, Optional ByVal bResetSource As Boolean = False, Optional ByVal FlashLabelIE As String = "")
         On Error GoTo Err_Handler
         Dim i As Integer
-        Dim newDisk As String = ""
-        Dim us As String = ""
+        Dim RegName As String = ""
+        Dim VolumeLabel As String = ""
         Dim ImageDrive As Button
         ' Defaults to the source controls so a combo box other than CbbSource or CbbDest still has
         ' a label and icon to update.
         Dim LabelDetect2 As Label = LabelDetect
         ImageDrive = ImageDriveSrc
         If cbb Is CbbSource Then
-            newDisk = "Source"
+            RegName = "Source"
             LabelDetect2 = LabelDetect
             ImageDrive = ImageDriveSrc
             If bResetSource Then ResetSource()
         End If
         If cbb Is CbbDest Then
-            newDisk = "Target"
+            RegName = "Target"
             LabelDetect2 = LabelDetectDest
             ImageDrive = ImageDriveDest
             If bResetSource Then ResetSource()
@@ -229,9 +220,9 @@ Err_Handler:
 
         cbb.Text = Path
         ' The chosen path is saved under "Source" or "Target" so it can be restored.
-        RegSetValue(newDisk, cbb.Text)
-        us = "<Erreur>"
-        LabelDetect2.Text = us
+        RegSetValue(RegName, cbb.Text)
+        VolumeLabel = "<Erreur>"
+        LabelDetect2.Text = VolumeLabel
         ' DriveInfo throws on a path whose first two characters are not a drive, such as a UNC
         ' path. The error is ignored so DriveInf stays Nothing and the "<Erreur>" text remains.
         On Error Resume Next
@@ -240,33 +231,33 @@ Err_Handler:
         i = 0
         If Not DriveInf Is Nothing Then
             If DriveInf.IsReady Then
-                us = DriveInf.VolumeLabel
-                Dim us2 As String = ""
+                VolumeLabel = DriveInf.VolumeLabel
+                Dim DriveTypeText As String = ""
                 ' The image index follows the numeric DriveType value (Unknown 0 to Ram 6). Any
                 ' other value, and a drive that is not ready, fall back to image 0.
                 i = DriveInf.DriveType
                 Select Case DriveInf.DriveType
                     Case DriveType.Unknown
-                        us2 = "Disque Inconnu"
+                        DriveTypeText = "Disque Inconnu"
                     Case DriveType.NoRootDirectory
-                        us2 = "Disque sans racine"
+                        DriveTypeText = "Disque sans racine"
                     Case DriveType.Removable
-                        us2 = "Disque amovible"
+                        DriveTypeText = "Disque amovible"
                     Case DriveType.Fixed
-                        us2 = "Disque interne"
+                        DriveTypeText = "Disque interne"
                     Case DriveType.Network
-                        us2 = "Disque réseau"
+                        DriveTypeText = "Disque réseau"
                     Case DriveType.CDRom
-                        us2 = "CD-ROM"
+                        DriveTypeText = "CD-ROM"
                     Case DriveType.Ram
-                        us2 = "Disque RAM"
+                        DriveTypeText = "Disque RAM"
                     Case Else
-                        us2 = "Disque inconnu"
+                        DriveTypeText = "Disque inconnu"
                         i = 0
                 End Select
                 ' Sizes are shown in binary gigabytes. For example, a total of 68719476736 bytes
                 ' shows "64.00 Go", and 17179869184 bytes free shows "25 % libre".
-                LabelDetect2.Text = Strings.Left(DriveInf.Name, 2) & " " & us & " (" & us2 & " - " & DriveInf.DriveFormat & " - " & Strings.Format(DriveInf.TotalSize / 1024 / 1024 / 1024, "0.00") & " Go - " & Strings.Format(DriveInf.TotalFreeSpace / DriveInf.TotalSize * 100, "0") & " % libre)"
+                LabelDetect2.Text = Strings.Left(DriveInf.Name, 2) & " " & VolumeLabel & " (" & DriveTypeText & " - " & DriveInf.DriveFormat & " - " & Strings.Format(DriveInf.TotalSize / 1024 / 1024 / 1024, "0.00") & " Go - " & Strings.Format(DriveInf.TotalFreeSpace / DriveInf.TotalSize * 100, "0") & " % libre)"
 
             Else
 
@@ -297,9 +288,7 @@ Err_Handler:
         Exit Sub
 
 Err_Handler:
-        Dim str As String
-        str = Err.Description
-        MsgBox(str)
+        MsgBox(Err.Description)
         ' Resume Next continues with the statement after the failure, so the icon, label and
         ' button refresh still happen.
         Resume Next
@@ -435,17 +424,14 @@ Err_Handler:
     Private Sub ListBox2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox2.SelectedIndexChanged
         On Error Resume Next
         Dim s As String
-        Dim info As System.IO.FileInfo
         ' While gNoResetDates is set, selection changes do not refresh the preview or the two date
         ' boxes.
         If gNoResetDates Then Exit Sub
         s = ""
-        info = Nothing
         Dim e2 As exItem = ListBox2.SelectedItem
         RefreshNbMin()
         If Not e2 Is Nothing Then
             s = Path.Combine(LabelPath.Text, e2.Key)
-            info = New System.IO.FileInfo(s)
             ShowFileEx(s, PictureBox2, LabelImgNom, LabelFileTitle2, ButtonMiniatures2, PictureBoxMovie2, ButtonShowPic2, Nothing, 2, "", "")
             ButtonShowPic2.Enabled = File.Exists(s)
             MaskedTextBox1.Text = e2.Tag
@@ -525,7 +511,6 @@ Err_Handler:
         Dim s As String = ""
 
         If Type = "I" Then
-            Dim s1 As String = ""
             s = "Insertion "
             If Drive <> "" Then
                 Dim b As Boolean = False
@@ -635,7 +620,6 @@ Err_Handler:
         Dim i As Integer
         Dim item As exItem
         Dim CurrentDir As String = ""
-        Dim stra As String = ""
         Dim bCheck As Boolean
         bCheck = True
         ' With RadioDirs checked, only rows in the same folder as the selected row are changed.
@@ -659,8 +643,7 @@ Err_Handler:
                     bCheck = (item.Tag = "<ext>")
                     If Mode <> "I" Then
                         If ComboBoxTypes.SelectedIndex > 0 Then
-                            stra = ComboBoxTypes.Text
-                            bCheck = (LCase(stra) = LCase(item.typ))
+                            bCheck = (LCase(ComboBoxTypes.Text) = LCase(item.typ))
                         End If
                     End If
                 Else
