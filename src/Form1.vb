@@ -5,7 +5,6 @@ Imports System.Drawing.Imaging
 Imports System.ComponentModel
 Imports System.Threading
 Imports System.Windows.Forms
-Imports Shell32
 Imports Microsoft.Win32
 Imports System.Management
 

@@ -82,7 +82,6 @@ Module ModuleTools2
         If Len(c) Then
             isInWord = InStr("<[/]>_-", c)
             If Not isInWord Then
-                Dim j As Integer
                 c = UCase(c)
                 isInWord = (c >= "A" And c <= "Z") Or (c >= "0" And c <= "9")
             End If
@@ -97,7 +96,6 @@ Module ModuleTools2
     Public Function getValue(ByVal Cmd As String, ByVal nm As String) As String
         Dim p As Integer
         Dim pe As Integer
-        Dim p1 As Integer
         getValue = ""
         p = InStr(1, " " & Cmd, " " & nm & "=", CompareMethod.Text)
         If p Then
@@ -113,7 +111,7 @@ Module ModuleTools2
     End Function
 
     Public Function getWord(ByVal Txt As String, ByVal p As Long, ByVal pe As Long, ByVal Ret As Long) As String
-        Dim b As String, p1 As Long, i As Long, OnSep As Boolean, PAvantT As Long, j As Long, c As String
+        Dim b As String, p1 As Long, i As Long, OnSep As Boolean, c As String
         Dim tk As String
         tk = "" & Chr(34) & Chr(39)
         If p < Len(Txt) And p <= pe Then
