@@ -46,7 +46,7 @@ Partial Public Class Form1
                 Dim bDirYMD As Boolean = (myval(Strings.Left(FileName, 2)) > 0 And Mid(FileName, 3, 1) = "-" And myval(Mid(FileName, 4, 2)) > 0)
 
                 If bDirYMD Then
-                    LabelDescriptionRep.Text = "Renommer " & Chr(34) & Strings.Left(FileName, 5) & Chr(34)
+                    LabelDescriptionRep.Text = "Renommer " & QuoFile(Strings.Left(FileName, 5))
                     TextBoxDescriptionRep.Text = Trim(Mid(FileName, 6))
                     ' The Tag keeps the description as loaded.
                     TextBoxDescriptionRep.Tag = TextBoxDescriptionRep.Text
@@ -258,7 +258,7 @@ Partial Public Class Form1
                     cFiles &= fi.LastWriteTime & " " & FileName & vbCrLf
 
                     If Len(strList) > 0 Then strList &= ","
-                    strList &= Chr(34) & FileName & Chr(34)
+                    strList &= QuoFile(FileName)
 
                     numFichier = numFichier + 1
 
@@ -698,7 +698,7 @@ Partial Public Class Form1
     Private Sub ListBox1_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ListBox1.KeyPress
         ' Every typed character is replaced with a null character, so key presses have no effect
         ' on the list.
-        e.KeyChar = Chr(0)
+        e.KeyChar = vbNullChar
     End Sub
 
     Private Sub ListBox1_MouseUp(sender As Object, e As MouseEventArgs) Handles ListBox1.MouseUp
@@ -730,7 +730,7 @@ Partial Public Class Form1
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
 
         On Error Resume Next
-        TabControl2.SelectedTab = TabControl2.TabPages(1)
+        TabControl2.SelectedTab = TabPage4
 
     End Sub
 
