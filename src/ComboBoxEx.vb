@@ -166,11 +166,11 @@ Public Class ComboBoxEx
         End If
         ' The bound is inclusive because count is an index, not a total.
         For x As Integer = 0 To count
-            Dim tempDir As String = regGetValue(m_RegSection & "." & x)
-            If tempDir <> "" And Strings.Left(tempDir, 1) <> "<" Then
+            Dim Entry As String = regGetValue(m_RegSection & "." & x)
+            If Entry <> "" And Strings.Left(Entry, 1) <> "<" Then
                 ' This comparison is case-sensitive, unlike the one in AddNewText.
-                If Not Items.Contains(tempDir) Then
-                    Items.Add(tempDir)
+                If Not Items.Contains(Entry) Then
+                    Items.Add(Entry)
                 End If
             End If
         Next
@@ -190,7 +190,7 @@ Public Class ComboBoxEx
 
     Public Sub LoadIniSectionKeys(ByVal IniFile As String, ByVal Section As String, Optional ByVal ClearBefore As Boolean = True)
         Dim ini As New ComINI
-        Dim coll As New Collection
+        Dim coll As Collection
         coll = ini.GetSectionCles(IniFile, Section)
         ' Captured before clearing, so the prior text can be reselected if the reloaded section
         ' still holds it.

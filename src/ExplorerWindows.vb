@@ -32,8 +32,8 @@ Public Class ExplorerWindows
             ' window entry.
             Cmd = System.IO.Path.GetDirectoryName(Cmd1)
 
-            Dim lProcessInit As New ArrayList
-            Dim lProcess As New ArrayList
+            Dim lProcessInit As ArrayList
+            Dim lProcess As ArrayList
 
             ' A folder that is already shown is closed first, so each folder has at most one
             ' recorded window.
@@ -93,9 +93,9 @@ Public Class ExplorerWindows
             oColItems = New SelectQuery("SELECT * FROM Win32_Process WHERE Name = 'EXPLORER.EXE'")
             objWMIService = New ManagementObjectSearcher(oColItems)
             ' A folder with no entry throws here and ends in the Catch with a message box.
-            Dim tNiProcess As String = ht.Item(Cmd).ToString
+            Dim RecordedId As String = ht.Item(Cmd).ToString
             For Each objItem In objWMIService.Get()
-                If objItem(Member).ToString = tNiProcess Then
+                If objItem(Member).ToString = RecordedId Then
 
                     objItem.InvokeMethod("Terminate", Nothing)
                     ' The entry is removed only when a matching process is found. An entry whose
@@ -132,8 +132,8 @@ Public Class ExplorerWindows
     Public Sub btnExStart()
 
         Try
-            Dim lProcessInit As New ArrayList
-            Dim lProcess As New ArrayList
+            Dim lProcessInit As ArrayList
+            Dim lProcess As ArrayList
 
             lProcessInit = getProcessIdList()
 
