@@ -13,19 +13,11 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 #Region "Declarations"
-    ''' <summary>
-    ''' WithEvents lets methods of this class handle ep's events through Handles clauses; assigning
-    ''' another instance to ep moves those handlers to the new instance and detaches them from the
-    ''' old one.
-    ''' </summary>
     WithEvents ep As New EventWatcherPolling
     Dim myComINI As New ComINI
 
     Private bStop As Boolean
     Private bGen As Boolean
-    ''' <summary>
-    ''' Both fields start at 0 before any layout code runs.
-    ''' </summary>
     Private Gapy As Integer = 0
     Private GapyLb As Integer = 0
 
@@ -39,31 +31,16 @@ Partial Public Class Form1
     Private CntNotDeleted As Long
     Private CntDel As Long
     Private CntStillCopied As Long
-    ''' <summary>
-    ''' CntTodo starts at an explicit 0, and the other counters start at 0 by default. All of these
-    ''' are Long, so totals can pass the Integer limit.
-    ''' </summary>
     Private CntTodo As Long = 0
     Private gNoResetDates As Boolean
 
-    ''' <summary>
-    ''' The leading underscores are part of the file names, so any match on these names must use the
-    ''' exact string.
-    ''' </summary>
     Const FILES_TXT As String = "__Files.cpd"
     Const REDATE_INI As String = "__Redate.ini"
     Const ThumbDir As String = "Thumbs"
     Private FirstDir As String
     Private AppName As String = "SyncroPhotoDirs"
 
-    ''' <summary>
-    ''' DirDates starts as an empty string, not Nothing, so string operations on it work before
-    ''' anything is stored.
-    ''' </summary>
     Private DirDates As String = ""
-    ''' <summary>
-    ''' myProc stays Nothing until a process is assigned, so callers must check it before use.
-    ''' </summary>
     Private myProc As Process = Nothing
     Dim Explorers As New ExplorerWindows
 
@@ -75,11 +52,6 @@ Partial Public Class Form1
 
 #End Region
 
-    ''' <summary>
-    ''' The field initializers for ep, myComINI and Explorers have already run when this body starts, but
-    ''' every control declared below stays Nothing until InitializeComponent returns, so no field
-    ''' initializer or code placed before this call may touch a control.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -87,12 +59,7 @@ Partial Public Class Form1
     'Form remplace la méthode Dispose pour nettoyer la liste des composants.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' Disposal of the component container is wrapped so that the base form is disposed even
-        ' when components.Dispose throws.
         Try
-            ' When disposing is False the call comes from the finalizer, and other managed objects
-            ' must not be touched then. components stays Nothing when the designer created nothing
-            ' that needs the container.
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
@@ -109,9 +76,6 @@ Partial Public Class Form1
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents ButtonNewDate As System.Windows.Forms.Button
     Friend WithEvents LabelRoot As System.Windows.Forms.Label
-    ''' <summary>
-    ''' ListBox1 is a CheckedListBox, so its items carry check states on top of the selection.
-    ''' </summary>
     Friend WithEvents ListBox1 As System.Windows.Forms.CheckedListBox
     Friend WithEvents ImageList2 As System.Windows.Forms.ImageList
     Friend WithEvents Button6 As System.Windows.Forms.Button
@@ -175,10 +139,6 @@ Partial Public Class Form1
     Friend WithEvents LabelDescriptionRep As System.Windows.Forms.Label
     Friend WithEvents TextBoxDescriptionRep As System.Windows.Forms.TextBox
     Friend WithEvents ButtonNewDescOK As System.Windows.Forms.Button
-    ''' <summary>
-    ''' The short type name resolves through the System.Windows.Forms import to the same Button type
-    ''' used by the other fields.
-    ''' </summary>
     Friend WithEvents ButtonReloadListe3 As Button
 
 End Class
