@@ -1,4 +1,4 @@
-' The rules that the jobs rest on
+' The Form1 helpers that detection and the previews rest on
 Public Class RulesTests
 
     <Fact>

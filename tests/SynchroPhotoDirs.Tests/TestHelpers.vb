@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The window made as the program's start makes it, folders of dated files, and answers to the
-''' message boxes and dialogs that a job raises.
+''' message boxes and dialogs that the program raises.
 ''' </summary>
 Module TestHelpers
 
