@@ -29,8 +29,8 @@ Public Class ExplorerWindows
             Dim Cmd As String
 
             ' The key is the parent folder of Cmd1, so two paths in the same folder share one
-            ' window entry.
-            Cmd = System.IO.Path.GetDirectoryName(Cmd1)
+            ' window entry. A drive root has no parent and is its own key.
+            Cmd = If(System.IO.Path.GetDirectoryName(Cmd1), Cmd1)
 
             Dim lProcessInit As ArrayList
             Dim lProcess As ArrayList

@@ -45,6 +45,11 @@ Public Class DriveTests
         Assert.Equal(Before + 1, Explorers())
         Quietly(Sub() Explorer.ProcessCreate("/select, " & Photo))
         Assert.Equal(Before + 1, Explorers())
+        Using Answering("OK")
+            Quietly(Sub() Explorer.ProcessCreate("/"))
+            Quietly(Sub() Explorer.ProcessCreate("/"))
+        End Using
+        Assert.Equal(Before + 2, Explorers())
         Explorer.ProcessTerminateAll()
         Assert.Equal(Before, Explorers())
     End Sub
