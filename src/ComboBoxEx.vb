@@ -59,14 +59,17 @@ Public Class ComboBoxEx
                 If MsgBox("Enlever " & Text & " ?", MsgBoxStyle.YesNo) = vbYes Then
                     Me.Items.RemoveAt(idx)
                     ' Selects the entry that moved into the removed slot, or else the new last
-                    ' entry. When the list empties, idx - 1 is -1, which clears the selection.
-                    If idx < Items.Count Then
-                        SelectedIndex = idx
-                    Else
-                        SelectedIndex = idx - 1
-                    End If
-                    If Me.Items.Count = 0 Then
+                    ' entry, passing over a "<" entry. With no other entry left, idx is -1, which
+                    ' clears the selection and the text; SelectedIndexChanged is raised then, since
+                    ' RemoveAt may have cleared the selection already. The focus, which the message
+                    ' box took, makes the change the user's for the form.
+                    If idx >= Items.Count Then idx = Items.Count - 1
+                    If idx >= 0 AndAlso Strings.Left(Items(idx), 1) = "<" Then idx = If(idx + 1 < Items.Count, idx + 1, idx - 1)
+                    Focus()
+                    SelectedIndex = idx
+                    If idx < 0 Then
                         Text = ""
+                        OnSelectedIndexChanged(EventArgs.Empty)
                     End If
                 End If
             End If

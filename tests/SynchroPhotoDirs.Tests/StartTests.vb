@@ -70,6 +70,19 @@ Public Class StartTests
             End Using
             Assert.Equal(Src, f.CbbSource.Text)
             Assert.NotEqual("", f.LabelDetect.Text)
+            ' The last folder of the history removed: the browse entry takes its slot, the folder
+            ' before it becomes the source, and the next start keeps it
+            Dim Last As Integer = f.CbbSource.Items.IndexOf("<Parcourir...>") - 1
+            Dim Removed As String = f.CbbSource.Items(Last), Kept As String = f.CbbSource.Items(Last - 1)
+            f.CbbSource.SelectedIndex = Last
+            Using Answering("Yes")
+                f.ButtonSrcDel.PerformClick()
+            End Using
+            Assert.Equal(Kept, f.CbbSource.Text)
+            CloseForm(f)
+            f = StartForm()
+            Assert.Equal(Kept, f.CbbSource.Text)
+            Assert.DoesNotContain(Removed, f.CbbSource.Items.Cast(Of Object).Select(Function(x) x.ToString))
         Finally
             CloseForm(f)
         End Try
